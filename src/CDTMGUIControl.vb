@@ -1,13 +1,12 @@
 Imports System.Reflection
 
 ''' <summary>
-''' ClassInterface None stops COM generating a class interface, so clients see only the interface
-''' declared by ComClass.
+''' ComClass makes the compiler give the class ClassInterface None, which stops COM generating a class
+''' interface, so clients see only the interface declared by ComClass.
 ''' </summary>
 <System.Runtime.InteropServices.ComVisibleAttribute(True), _
 Microsoft.VisualBasic.ComClass(CDtmGUIControl.ClassId, CDtmGUIControl.InterfaceId, CDtmGUIControl.EventsId), _
-System.Runtime.InteropServices.ProgIdAttribute(CDtmGUIControl.ProgIdId), _
-System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
+System.Runtime.InteropServices.ProgIdAttribute(CDtmGUIControl.ProgIdId)> _
 Public Class CDtmGUIControl
     Inherits DtmMainLib.GUI.CJaldetoActiveXInterface
 

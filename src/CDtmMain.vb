@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 
 Imports IKS.DTM.FDT.Runtime
 
-<Microsoft.VisualBasic.ComClass(CDtmMain.ClassId, CDtmMain.InterfaceId, CDtmMain.EventsId), System.Runtime.InteropServices.ProgIdAttribute(CDtmMain.ProgIdId), System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
+<Microsoft.VisualBasic.ComClass(CDtmMain.ClassId, CDtmMain.InterfaceId, CDtmMain.EventsId), System.Runtime.InteropServices.ProgIdAttribute(CDtmMain.ProgIdId)> _
 Public Class CDtmMain
     Inherits DtmMainLib.DtmMain.CDtmMainPrototypeHART
 
