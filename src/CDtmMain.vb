@@ -2,8 +2,6 @@ Imports System.Reflection
 Imports System.IO
 Imports System.Windows.Forms
 
-Imports IKS.DTM.FDT.Runtime
-
 <Microsoft.VisualBasic.ComClass(CDtmMain.ClassId, CDtmMain.InterfaceId, CDtmMain.EventsId), System.Runtime.InteropServices.ProgIdAttribute(CDtmMain.ProgIdId)> _
 Public Class CDtmMain
     Inherits DtmMainLib.DtmMain.CDtmMainPrototypeHART
@@ -37,9 +35,8 @@ Public Class CDtmMain
     Public Overrides Sub AboutDialog()
         Dim msgText As String = "IKS DTM " & "Version: "
 
-        ' Without a runtime context no version is appended and the box text ends after "Version:
-        ' ".
-        If Not (CType(Me, CRTInterfaceWrapper).RTContext Is Nothing) Then
+        ' Without a runtime context no version is appended and the box text ends after "Version: ".
+        If Not (RTContext Is Nothing) Then
             Dim assemblyVersion As Version = System.Reflection.Assembly.GetAssembly(Me.GetType).GetName.Version
             If Not (assemblyVersion Is Nothing) Then
                 ' All four parts are always shown, for example 1.2.0.5.
