@@ -40,9 +40,9 @@ Public Class CDtmMain
             Dim assemblyVersion As Version = System.Reflection.Assembly.GetAssembly(Me.GetType).GetName.Version
             If Not (assemblyVersion Is Nothing) Then
                 ' All four parts are always shown, for example 1.2.0.5.
-                msgText &= (String.Format("{0}.{1}.{2}.{3}", assemblyVersion.Major, assemblyVersion.Minor, assemblyVersion.Build, assemblyVersion.Revision))
+                msgText &= String.Format("{0}.{1}.{2}.{3}", assemblyVersion.Major, assemblyVersion.Minor, assemblyVersion.Build, assemblyVersion.Revision)
             Else
-                msgText &= ("not yet accessible")
+                msgText &= "not yet accessible"
             End If
         End If
 
